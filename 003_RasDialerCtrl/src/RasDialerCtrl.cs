@@ -103,6 +103,26 @@ namespace RasDialerCtrl
         void Timeout();
     }
 
+    /// <summary>
+    /// Event interface of the control. It declares no events: DialerClass already has methods named
+    /// Connect and Disconnect, and a ComImport class can't implement events of those names in C#.
+    /// </summary>
+    [ComVisible(false)]
+    [TypeLibType(TypeLibTypeFlags.FHidden)]
+    public interface _DRasDialerEvents_Event
+    {
+    }
+
+    /// <summary>
+    /// Coclass interface: same GUID as _DRasDialer, and creating it creates a DialerClass.
+    /// </summary>
+    [ComImport]
+    [Guid("86E75BE1-83F1-11CF-A8A0-444553540000")]
+    [CoClass(typeof(DialerClass))]
+    public interface Dialer : _DRasDialer, _DRasDialerEvents_Event
+    {
+    }
+
     [ComVisible(false)]
     public delegate void _DRasDialerEvents_ConnectEventHandler();
 

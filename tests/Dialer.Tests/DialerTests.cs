@@ -1,0 +1,90 @@
+using System;
+using System.Collections.Generic;
+using System.Runtime.InteropServices;
+using AxRasDialerCtrl;
+using RasDialerCtrl;
+using Xunit;
+
+public class DialerTests
+{
+    // L1: the multicaster stands where the control's connection point calls it.
+    [Fact]
+    public void WrapperRaisesEachControlEventAndSendsHandlerEditsBack()
+    {
+        var dialer = new AxDialer();
+        var seen = new List<string>();
+        dialer.OnConnect += (s, e) => seen.Add("connect " + (s == dialer));
+        dialer.OnDisconnect += (s, e) => seen.Add("disconnect " + (s == dialer));
+        dialer.OnTimeout += (s, e) => seen.Add("timeout " + (s == dialer));
+        dialer.OnLastError += (s, e) =>
+        {
+            seen.Add("lasterror " + (s == dialer) + " " + e.errorCode + " " + e.errorString);
+            e.errorCode = 0;
+            e.errorString = "handled";
+            e.response = 1;
+        };
+        dialer.OnStatus += (s, e) => { seen.Add("status " + (s == dialer) + " " + e.state); e.state = 9; };
+        var control = new AxDialerEventMulticaster(dialer);
+
+        short code = 678, response = 0, state = 3;
+        string text = "no answer";
+        control.Connect();
+        control.LastError(ref code, ref text, ref response);
+        control.Status(ref state);
+        control.Timeout();
+        control.Disconnect();
+
+        Assert.Equal(new[] { "connect True", "lasterror True 678 no answer", "status True 3", "timeout True", "disconnect True" }, seen);
+        Assert.Equal((0, "handled", 1, 9), (code, text, response, state));
+    }
+
+    // L2
+    [Fact]
+    public void SinkHelperForwardsToDelegatesWithRefWriteBack()
+    {
+        var sink = (_DRasDialerEvents_SinkHelper)Activator.CreateInstance(typeof(_DRasDialerEvents_SinkHelper), true);
+        var seen = new List<string>();
+        sink.m_ConnectDelegate = () => seen.Add("connect");
+        sink.m_DisconnectDelegate = () => seen.Add("disconnect");
+        sink.m_TimeoutDelegate = () => seen.Add("timeout");
+        sink.m_LastErrorDelegate = (ref short c, ref string t, ref short r) => { seen.Add("lasterror " + c + " " + t); c = 1; t = "retry"; r = 2; };
+        sink.m_StatusDelegate = (ref short s) => { seen.Add("status " + s); s = 4; };
+
+        short code = 5, response = 0, state = 6;
+        string text = "busy";
+        sink.Connect();
+        sink.LastError(ref code, ref text, ref response);
+        sink.Status(ref state);
+        sink.Timeout();
+        sink.Disconnect();
+
+        Assert.Equal(new[] { "connect", "lasterror 5 busy", "status 6", "timeout", "disconnect" }, seen);
+        Assert.Equal((1, "retry", 2, 4), (code, text, response, state));
+    }
+
+    [Fact]
+    public void SinkHelperDropsEventsWithoutDelegate()
+    {
+        var sink = (_DRasDialerEvents_SinkHelper)Activator.CreateInstance(typeof(_DRasDialerEvents_SinkHelper), true);
+        short code = 5, response = 0, state = 6;
+        string text = "busy";
+
+        sink.Connect();
+        sink.LastError(ref code, ref text, ref response);
+        sink.Status(ref state);
+        sink.Timeout();
+        sink.Disconnect();
+
+        Assert.Equal((5, "busy", 0, 6), (code, text, response, state));
+    }
+
+    // L3
+    [Fact]
+    public void DialerIsTheCoclassInterfaceOfDialerClass()
+    {
+        Assert.Equal(typeof(DialerClass), ((CoClassAttribute)Attribute.GetCustomAttribute(typeof(Dialer), typeof(CoClassAttribute))).CoClass);
+        Assert.Equal(typeof(_DRasDialer).GUID, typeof(Dialer).GUID);
+        Assert.True(typeof(Dialer).IsAssignableFrom(typeof(DialerClass)));
+        Assert.True(typeof(_DRasDialerEvents_Event).IsAssignableFrom(typeof(Dialer)));
+    }
+}
