@@ -129,7 +129,7 @@ Public Class Form1
             Me.Dispose()
 
             FrmMain.Close()
-
+            Exit Sub
         End If
         MyBase.WndProc(m)
     End Sub
