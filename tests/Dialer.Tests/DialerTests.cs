@@ -7,6 +7,19 @@ using Xunit;
 
 public class DialerTests
 {
+    // Calls each event as the control does, and returns what came back through ref.
+    private static (short, string, short, short) RaiseAll(_DRasDialerEvents events)
+    {
+        short code = 678, response = 0, state = 3;
+        string text = "no answer";
+        events.Connect();
+        events.LastError(ref code, ref text, ref response);
+        events.Status(ref state);
+        events.Timeout();
+        events.Disconnect();
+        return (code, text, response, state);
+    }
+
     // L1: the multicaster stands where the control's connection point calls it.
     [Fact]
     public void WrapperRaisesEachControlEventAndSendsHandlerEditsBack()
@@ -24,18 +37,11 @@ public class DialerTests
             e.response = 1;
         };
         dialer.OnStatus += (s, e) => { seen.Add("status " + (s == dialer) + " " + e.state); e.state = 9; };
-        var control = new AxDialerEventMulticaster(dialer);
 
-        short code = 678, response = 0, state = 3;
-        string text = "no answer";
-        control.Connect();
-        control.LastError(ref code, ref text, ref response);
-        control.Status(ref state);
-        control.Timeout();
-        control.Disconnect();
+        var back = RaiseAll(new AxDialerEventMulticaster(dialer));
 
         Assert.Equal(new[] { "connect True", "lasterror True 678 no answer", "status True 3", "timeout True", "disconnect True" }, seen);
-        Assert.Equal((0, "handled", 1, 9), (code, text, response, state));
+        Assert.Equal((0, "handled", 1, 9), back);
     }
 
     // L2
@@ -50,32 +56,18 @@ public class DialerTests
         sink.m_LastErrorDelegate = (ref short c, ref string t, ref short r) => { seen.Add("lasterror " + c + " " + t); c = 1; t = "retry"; r = 2; };
         sink.m_StatusDelegate = (ref short s) => { seen.Add("status " + s); s = 4; };
 
-        short code = 5, response = 0, state = 6;
-        string text = "busy";
-        sink.Connect();
-        sink.LastError(ref code, ref text, ref response);
-        sink.Status(ref state);
-        sink.Timeout();
-        sink.Disconnect();
+        var back = RaiseAll(sink);
 
-        Assert.Equal(new[] { "connect", "lasterror 5 busy", "status 6", "timeout", "disconnect" }, seen);
-        Assert.Equal((1, "retry", 2, 4), (code, text, response, state));
+        Assert.Equal(new[] { "connect", "lasterror 678 no answer", "status 3", "timeout", "disconnect" }, seen);
+        Assert.Equal((1, "retry", 2, 4), back);
     }
 
     [Fact]
     public void SinkHelperDropsEventsWithoutDelegate()
     {
         var sink = (_DRasDialerEvents_SinkHelper)Activator.CreateInstance(typeof(_DRasDialerEvents_SinkHelper), true);
-        short code = 5, response = 0, state = 6;
-        string text = "busy";
 
-        sink.Connect();
-        sink.LastError(ref code, ref text, ref response);
-        sink.Status(ref state);
-        sink.Timeout();
-        sink.Disconnect();
-
-        Assert.Equal((5, "busy", 0, 6), (code, text, response, state));
+        Assert.Equal((678, "no answer", 0, 3), RaiseAll(sink));
     }
 
     // L3
