@@ -1,5 +1,3 @@
-Imports SearchTOP1
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ' SearchTOP's jobs, each from the program's own start, with no serial stored unless a test stores
