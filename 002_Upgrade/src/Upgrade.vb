@@ -7,8 +7,8 @@ Public Class Upgrade
         Dim updatefolder As String
         updatefolder = IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase)
         updatefolder = updatefolder.Replace("file:\", "").Replace("file:", "")
-        My.Computer.Network.DownloadFile("http://updates.example/webadmin/upgrade/AUTO.exe", updatefolder + "\AUTO.exe", "", "", True, 500, True)
-        My.Computer.Network.DownloadFile("http://updates.example/webadmin/upgrade/SearchTOP.exe", updatefolder + "\SearchTOP.exe", "", "", True, 500, True)
+        My.Computer.Network.DownloadFile("https://updates.example/webadmin/upgrade/AUTO.exe", updatefolder + "\AUTO.exe", "", "", True, 500, True)
+        My.Computer.Network.DownloadFile("https://updates.example/webadmin/upgrade/SearchTOP.exe", updatefolder + "\SearchTOP.exe", "", "", True, 500, True)
         Dim filepath As String
         filepath = IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase) + IO.Path.DirectorySeparatorChar + "SearchTOP.exe"
         filepath = filepath.Replace("file:\", "").Replace("file:", "")

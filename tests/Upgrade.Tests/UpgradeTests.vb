@@ -1,7 +1,7 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ' Upgrade's jobs from the program's own start. SearchTOP.exe lies beside Upgrade.exe, as installed;
-' updates.example is the stand-in server, this process's proxy, serving the new files from served.
+' updates.example is the stand-in server, this process's proxy, serving the new files from served over HTTPS.
 Public Class UpgradeTests
     Private Shared ReadOnly folder As String = IO.Path.GetDirectoryName(New Uri(GetType(Global.Upgrade.Upgrade).Assembly.CodeBase).LocalPath)
     Private Shared ReadOnly served As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
@@ -10,6 +10,8 @@ Public Class UpgradeTests
         IO.File.WriteAllText(IO.Path.Combine(served, "AUTO.exe"), "AUTO.exe of " & Date.Now.Ticks)
         IO.File.Copy(IO.Path.Combine(folder, "SearchTOP.exe"), IO.Path.Combine(served, "SearchTOP.exe"))
         Net.WebRequest.DefaultWebProxy = New Net.WebProxy("127.0.0.1", VendorServer.VendorServer.Start(0, served))
+        ' This process trusts the stand-in's certificate for updates.example, as the README's start has it trusted.
+        Net.ServicePointManager.ServerCertificateValidationCallback = Function(sender, certificate, chain, errors) certificate.GetCertHashString() = VendorServer.VendorServer.Certificate.GetCertHashString()
     End Sub
 
     Private Shared Function Start(ByVal act As Action(Of Global.Upgrade.Upgrade)) As List(Of String)
@@ -44,6 +46,7 @@ Public Class UpgradeTests
         Assert.Equal(1, StopSearchTop())
         Assert.Equal(DialogResult.OK, result)
         For Each name In {"AUTO.exe", "SearchTOP.exe"}
+            Assert.Contains("https://updates.example/webadmin/upgrade/" & name, VendorServer.VendorServer.Requests)
             Assert.Equal(IO.File.ReadAllBytes(IO.Path.Combine(served, name)), IO.File.ReadAllBytes(IO.Path.Combine(folder, name)))
         Next
     End Sub
