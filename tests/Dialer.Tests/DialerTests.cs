@@ -20,7 +20,7 @@ public class DialerTests
         return (code, text, response, state);
     }
 
-    // L1: the multicaster stands where the control's connection point calls it.
+    // The multicaster stands where the control's connection point calls it.
     [Fact]
     public void WrapperRaisesEachControlEventAndSendsHandlerEditsBack()
     {
@@ -44,7 +44,6 @@ public class DialerTests
         Assert.Equal((0, "handled", 1, 9), back);
     }
 
-    // L2
     [Fact]
     public void SinkHelperForwardsToDelegatesWithRefWriteBack()
     {
@@ -70,7 +69,6 @@ public class DialerTests
         Assert.Equal((678, "no answer", 0, 3), RaiseAll(sink));
     }
 
-    // L3
     [Fact]
     public void DialerIsTheCoclassInterfaceOfDialerClass()
     {

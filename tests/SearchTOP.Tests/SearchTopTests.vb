@@ -23,7 +23,6 @@ Public Class SearchTopTests
         Return Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software", "bribeRelSearchTOP", Nothing)
     End Function
 
-    ' S1
     <Fact>
     Public Sub WithoutSerialTheRegistrationWindowShowsAndTheMainWindowStaysHidden()
         Start(Sub()
@@ -45,7 +44,6 @@ Public Class SearchTopTests
         End Try
     End Sub
 
-    ' S2
     <Fact>
     Public Sub Form1RegisterNamesTheFirstEmptyFieldThenTheLicenceServerRefuses()
         Dim messages = Start(Sub()
@@ -90,7 +88,6 @@ Public Class SearchTopTests
         End Try
     End Sub
 
-    ' S3
     <Fact>
     Public Sub Form1CancelEndsTheProgram()
         Start(Sub()
@@ -101,7 +98,7 @@ Public Class SearchTopTests
               End Sub)
     End Sub
 
-    ' S4. Maximized can't be seen here: with no window manager, X keeps the window's size.
+    ' Maximized can't be seen here: with no window manager, X keeps the window's size.
     <Fact>
     Public Sub Form1TrialOpensTheRegistrationWindow()
         Start(Sub()
@@ -112,7 +109,6 @@ Public Class SearchTopTests
               End Sub)
     End Sub
 
-    ' S5
     <Fact>
     Public Sub Form1BuyOpensTheRegistrationWindow()
         Start(Sub()
@@ -123,7 +119,7 @@ Public Class SearchTopTests
               End Sub)
     End Sub
 
-    ' S6: a press on the close box (WM_NCLBUTTONDOWN on HTCLOSE).
+    ' A press on the close box (WM_NCLBUTTONDOWN on HTCLOSE).
     <Fact>
     Public Sub Form1CloseBoxEndsTheProgram()
         Start(Sub()
@@ -135,7 +131,6 @@ Public Class SearchTopTests
               End Sub)
     End Sub
 
-    ' S7
     <Fact>
     Public Sub RegistrationFormRegisterSendsTheFieldsAsTypedAndTheLicenceServerRefuses()
         Dim messages = Start(Sub()
@@ -154,7 +149,6 @@ Public Class SearchTopTests
         Assert.Null(StoredSerial())
     End Sub
 
-    ' S8
     <Fact>
     Public Sub RegistrationFormCancelEndsTheProgram()
         Start(Sub()
@@ -168,7 +162,6 @@ Public Class SearchTopTests
               End Sub)
     End Sub
 
-    ' S9
     <Fact>
     Public Sub RegistrationFormTrialAndBuyButtonsGoBackToTheBrowserTab()
         Start(Sub()
@@ -182,7 +175,7 @@ Public Class SearchTopTests
               End Sub)
     End Sub
 
-    ' S10: the menu's owner is the main window, which outlives Form1.
+    ' The menu's owner is the main window, which outlives Form1.
     <Fact>
     Public Sub RegistrationFormBrowserMenuOpensAndItsItemsRun()
         Start(Sub()

@@ -1,7 +1,7 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ' Upgrade's jobs from the program's own start. SearchTOP.exe lies beside Upgrade.exe, as installed;
-' updates.example is the stand-in server, this process's proxy, serving the new files from served over HTTPS.
+' updates.example is the stand-in server, this process's proxy, serving the new files from "served" over HTTPS.
 Public Class UpgradeTests
     Private Shared ReadOnly folder As String = IO.Path.GetDirectoryName(New Uri(GetType(Global.Upgrade.Upgrade).Assembly.CodeBase).LocalPath)
     Private Shared ReadOnly served As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
@@ -28,13 +28,11 @@ Public Class UpgradeTests
         Return started.Count
     End Function
 
-    ' U1
     <Fact>
     Public Sub StartOpensTheUpgradeDialog()
         Start(Sub(dialog) Assert.True(dialog.Visible))
     End Sub
 
-    ' U2
     <Fact>
     Public Sub ConfirmDownloadsBothFilesIntoTheProgramsFolderAndStartsSearchTop()
         IO.File.Delete(IO.Path.Combine(folder, "SearchTOP.exe"))
@@ -51,7 +49,6 @@ Public Class UpgradeTests
         Next
     End Sub
 
-    ' U3
     <Fact>
     Public Sub CancelStartsSearchTopWithoutDownloading()
         Dim asked = VendorServer.VendorServer.Requests.Count
