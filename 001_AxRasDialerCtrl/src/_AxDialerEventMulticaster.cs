@@ -52,24 +52,20 @@ namespace AxRasDialerCtrl
 
         public virtual void Connect()
         {
-            EventArgs e = new EventArgs();
-
             // The wrapper, not this multicaster, is passed as sender.
-            parent.RaiseOnConnectEvent((object)parent, e);
+            parent.RaiseOnConnectEvent(parent, new EventArgs());
         }
 
         public virtual void Disconnect()
         {
-            EventArgs e = new EventArgs();
-
-            parent.RaiseOnDisconnectEvent((object)parent, e);
+            parent.RaiseOnDisconnectEvent(parent, new EventArgs());
         }
 
         public virtual void LastError(ref short errorCode, ref string errorString, ref short response)
         {
             _DRasDialerEvents_LastErrorEvent e = new _DRasDialerEvents_LastErrorEvent(errorCode, errorString, response);
 
-            parent.RaiseOnLastErrorEvent((object)parent, e);
+            parent.RaiseOnLastErrorEvent(parent, e);
 
             // Runs after the handlers return, so their edits to the error code, text and response
             // reach the control through the ref parameters.
@@ -83,7 +79,7 @@ namespace AxRasDialerCtrl
         {
             _DRasDialerEvents_StatusEvent e = new _DRasDialerEvents_StatusEvent(state);
 
-            parent.RaiseOnStatus((object)parent, e);
+            parent.RaiseOnStatus(parent, e);
 
             // Returns a handler's change to the state through the ref parameter.
             state = e.state;
@@ -92,9 +88,7 @@ namespace AxRasDialerCtrl
 
         public virtual void Timeout()
         {
-            EventArgs e = new EventArgs();
-
-            parent.RaiseOnTimeoutEvent((object)parent, e);
+            parent.RaiseOnTimeoutEvent(parent, new EventArgs());
         }
     } // end AxDialerEventMulticaster
 

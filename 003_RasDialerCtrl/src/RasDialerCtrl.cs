@@ -52,7 +52,7 @@ namespace RasDialerCtrl
         /// indexed property, told apart only by the invoke kind, so the two ids must stay equal.
         /// </summary>
         [DispId(55)]
-        void set_NameServer([In] short Index, [In] [MarshalAs(UnmanagedType.BStr)] string p1);
+        void set_NameServer([In] short Index, [In] [MarshalAs(UnmanagedType.BStr)] string Value);
 
         [DispId(56)]
         short LoadEntry([In] [MarshalAs(UnmanagedType.BStr)] string PhoneEntry);
@@ -207,7 +207,7 @@ namespace RasDialerCtrl
 
         [DispId(55)]
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
-        extern public virtual void set_NameServer([In] short Index, [In] [MarshalAs(UnmanagedType.BStr)] string p1);
+        extern public virtual void set_NameServer([In] short Index, [In] [MarshalAs(UnmanagedType.BStr)] string Value);
 
         [DispId(56)]
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
@@ -267,16 +267,16 @@ namespace RasDialerCtrl
         /// Parameters are passed on by ref, so changes a handler makes to the error code, text or
         /// response reach the control.
         /// </summary>
-        public void LastError([In] [Out] ref short a, [In] [Out] [MarshalAs(UnmanagedType.BStr)] ref string b, [In] [Out] ref short c)
+        public void LastError([In] [Out] ref short ErrorCode, [In] [Out] [MarshalAs(UnmanagedType.BStr)] ref string ErrorString, [In] [Out] ref short Response)
         {
             if (m_LastErrorDelegate != null)
-                m_LastErrorDelegate(ref a, ref b, ref c);
+                m_LastErrorDelegate(ref ErrorCode, ref ErrorString, ref Response);
         }
 
-        public void Status([In] [Out] ref short a)
+        public void Status([In] [Out] ref short State)
         {
             if (m_StatusDelegate != null)
-                m_StatusDelegate(ref a);
+                m_StatusDelegate(ref State);
         }
 
         public void Timeout()
