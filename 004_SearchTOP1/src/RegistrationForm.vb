@@ -112,7 +112,7 @@ Public Class RegistrationForm
     End Sub
 
 
-    Private Sub reg_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub RegistrationForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim sn1 As String
         sn1 = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software", "bribeRelSearchTOP2", Nothing)
         Me.WebBrowser1.Navigate("http://www.vendor.example/webreg.php?DeviceID=" & Get_PscDrv_SNo(0) & "&osn=" & sn1)
